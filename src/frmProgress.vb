@@ -1,0 +1,21 @@
+''' <summary>
+''' No control box and always on top, so only code can close it.
+''' </summary>
+Public Class frmProgress
+    Inherits System.Windows.Forms.Form
+
+#Region " Windows Form Designer generated code "
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
+#End Region
+
+End Class
