@@ -80,9 +80,9 @@ Public Class CSVContacts
             For i = 0 To CType(firstIndex.Length - 1, Int32)
                 Dim secondIndex As String() = firstIndex(i).Split(",".ToCharArray())
                 For j = 0 To CType(secondIndex.Length - 1, Int32)
-                    ' Splitting on LF alone leaves a CR on CRLF lines, and the final Trim
-                    ' removes it. Quotes are trimmed first, so "Smith" becomes Smith.
-                    textArray(i, j) = secondIndex(j).Trim("""".ToCharArray()).Trim()
+                    ' Splitting on LF alone leaves a CR on CRLF lines. CRs and quotes are
+                    ' trimmed together first, so "Smith" becomes Smith at a line's end too.
+                    textArray(i, j) = secondIndex(j).Trim(("""" & vbCr).ToCharArray()).Trim()
                 Next
                 myProgress.ProgressBar1.Value += 1
             Next

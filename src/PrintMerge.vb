@@ -25,6 +25,8 @@ Public Class PrintMerge
     Private contactArray() As frmMapping.Contact
     Private addrFont, retFont As Drawing.Font
     Private retAddr As String
+    ' The next contact each layout prints. Each job starts its counter at 0.
+    Private num10EnvCounter, postcardCounter, postcardSheetCounter, qtrFoldCounter As Integer
 
     ' Constructors.
     Public Sub New()
@@ -170,14 +172,13 @@ Public Class PrintMerge
             ' sits at 0.5 in by 0.25 in, and the recipient at 4 in by 2 in.
             .Landscape = True
         End With
+        num10EnvCounter = 0
         ' Print the document.
         Env10PrintDocument.Print()
     End Sub
 
     Private Sub Env10PrintDocument_PrintPage(ByVal sender As Object, _
       ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles Env10PrintDocument.PrintPage
-        ' Determine which envelope we should print based on the counter.
-        Static num10EnvCounter As Integer = 0
         ' Exit if we printed all of the envelopes.
         If num10EnvCounter >= contactArray.Length Then Exit Sub
         ' Print the envelope.
@@ -215,6 +216,7 @@ Public Class PrintMerge
             ps.Height = 400
             ps.Width = 600
         End With
+        postcardCounter = 0
         ' Print the document.
         PostcardPrintDocument.Print()
     End Sub
@@ -222,8 +224,6 @@ Public Class PrintMerge
     Private Sub PostcardPrintDocument_PrintPage(ByVal sender As Object, _
       ByVal e As System.Drawing.Printing.PrintPageEventArgs) _
       Handles PostcardPrintDocument.PrintPage
-        ' Determine which address we should print based on the counter.
-        Static postcardCounter As Integer = 0
         ' Exit if we printed all of the addresses.
         If postcardCounter >= contactArray.Length Then Exit Sub
         ' Print the postcard.
@@ -254,6 +254,7 @@ Public Class PrintMerge
               PaperKind.Letter)
             .Landscape = True
         End With
+        postcardSheetCounter = 0
         ' Print the document.
         PostcardSheetPrintDocument.Print()
     End Sub
@@ -266,8 +267,6 @@ Public Class PrintMerge
     Private Sub PostcardSheetPrintDocument_PrintPage(ByVal sender As Object, _
       ByVal e As System.Drawing.Printing.PrintPageEventArgs) _
       Handles PostcardSheetPrintDocument.PrintPage
-        ' Determine which address we should print based on the counter.
-        Static postcardSheetCounter As Integer = 0
         ' Exit if we printed all of the addresses.
         If postcardSheetCounter >= contactArray.Length Then Exit Sub
         ' Print the postcard.
@@ -332,12 +331,12 @@ Public Class PrintMerge
             ps.Height = 438
             ps.Width = 575
         End With
+        qtrFoldCounter = 0
         QtrFoldPrintDocument.Print()
     End Sub
 
     Private Sub QtrFoldPrintDocument_PrintPage(ByVal sender As Object, _
       ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles QtrFoldPrintDocument.PrintPage
-        Static qtrFoldCounter As Integer = 0
         If qtrFoldCounter >= contactArray.Length Then Exit Sub
         ' Only this layout places the return address at the printer's margin instead of at a fixed
         ' offset.

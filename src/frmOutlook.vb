@@ -130,11 +130,8 @@ Public Class frmOutlook
             contactArray = olContacts.GetContactArray(storeIds, Nothing)
         End If
 
-        'Check if the contactArray has any contacts.
-        If contactArray.Length = 0 Then
-            MessageBox.Show("No contacts have been selected.", "Error!", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            Exit Sub
-        End If
+        ' GetContactArray returns Nothing when no contact matched, and has told the user already.
+        If contactArray Is Nothing Then Exit Sub
 
         'Make this invisible
         Me.Hide()

@@ -79,6 +79,34 @@ Public Class frmPrint
             mergePrint.AddressFont = .Font
         End With
     End Sub
+    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If lstContacts.CheckedIndices.Count = 0 Then
+            MessageBox.Show("Select the contacts to print.", "Error!", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            lstContacts.Focus()
+            Exit Sub
+        End If
+        ReDim selectedContacts(lstContacts.CheckedIndices.Count - 1)
+        For i As Integer = 0 To selectedContacts.Length - 1
+            selectedContacts(i) = contactArray(lstContacts.CheckedIndices(i))
+        Next
+        Dim printType As PrintMerge.MergeType = PrintMerge.MergeType.Number10Envelope
+        If rdoQtrFold.Checked Then
+            printType = PrintMerge.MergeType.QuarterFoldEnvelope
+        ElseIf rdoPostcard.Checked Then
+            printType = PrintMerge.MergeType.Postcard
+        ElseIf rdoPostcardSheet.Checked Then
+            printType = PrintMerge.MergeType.PostcardSheet
+        End If
+        With mergePrint
+            .Contacts = selectedContacts
+            .ReturnAddress = txtReturnAddress.Text
+            PrintDialog1.PrinterSettings = .PrintSettings(printType)
+            If PrintDialog1.ShowDialog() = DialogResult.OK Then
+                .PrintSettings(printType) = PrintDialog1.PrinterSettings
+                .Print(printType)
+            End If
+        End With
+    End Sub
     Private Sub frmPrint_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         With mergePrint
             ' The return address must be loaded before the text box reads it below.
