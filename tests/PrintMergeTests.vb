@@ -3,6 +3,9 @@ Imports System.Drawing.Printing
 Imports System.IO
 Imports Xunit
 
+' Mono's Windows Forms and GDI+ fail when used from several threads at once: one test class at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class PrintMergeTests
 
     Private Function Contacts(ByVal count As Integer) As frmMapping.Contact()
