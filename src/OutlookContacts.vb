@@ -46,13 +46,15 @@ Public Class OutlookContacts
 
             Dim Folder As Outlook.MAPIFolder = CType(entry, Outlook.MAPIFolder)
 
-            ' The loop variable is typed ContactItem, so each folder is expected to hold only
-            ' contact items.
-            For Each Item As Outlook.ContactItem In Folder.Items
+            ' Distribution lists and other items that are not contacts are skipped.
+            For Each folderItem As Object In Folder.Items
+                Dim Item As Outlook.ContactItem = TryCast(folderItem, Outlook.ContactItem)
 
-                If Item.Categories IsNot Nothing Then
+                If Item IsNot Nothing AndAlso Item.Categories IsNot Nothing Then
                     Dim itemCategories As String = Item.Categories
-                    For Each s As String In itemCategories.Split(vbLf)
+                    ' Outlook separates the categories with commas, as in "Family, Work".
+                    For Each s As String In itemCategories.Split(","c)
+                        s = s.Trim()
                         ' Duplicates are dropped, and categories keep the order in which they are
                         ' first seen.
                         If Not aList.Contains(s) Then

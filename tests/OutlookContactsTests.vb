@@ -10,9 +10,10 @@ Public Class OutlookContactsTests
 
     Public Sub New()
         Dim store As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-        WriteFolder(store, "Mailbox/Contacts", "Ann Lee" & vbTab & "12 Birch Rd" & vbTab & "Dayton" & vbTab & "OH" & vbTab & "45402" & vbTab & "Family,Work" & vbLf &
+        WriteFolder(store, "Mailbox/Contacts", "Ann Lee" & vbTab & "12 Birch Rd" & vbTab & "Dayton" & vbTab & "OH" & vbTab & "45402" & vbTab & "Family, Work" & vbLf &
             "Bob Ruiz" & vbTab & "48 Cedar Ln" & vbTab & "Austin" & vbTab & "TX" & vbTab & "78701" & vbLf)
         WriteFolder(store, "Mailbox/Inbox/Club", "Eve Stone" & vbTab & "7 Hill St" & vbTab & "Salem" & vbTab & "OR" & vbTab & "97301" & vbTab & "Work" & vbLf)
+        File.WriteAllText(Path.Combine(store, "Mailbox/Contacts/lists.txt"), "Neighbours" & vbLf)
         Directory.CreateDirectory(Path.Combine(store, "Mailbox/Sent"))
         Environment.SetEnvironmentVariable("OUTLOOK_STORE", store)
         contacts = New OutlookContacts()

@@ -2,8 +2,9 @@
 ' plain replacement holds only the members that OutlookContacts and frmOutlook call.
 ' Its store is the folder that the OUTLOOK_STORE environment variable names. Each subfolder is a
 ' folder, nested ones too. A folder holding contacts.txt is a contact folder, one contact a line,
-' tab-separated: full name, street, city, state, postal code, categories (comma-separated).
-' Other folders are mail folders.
+' tab-separated: full name, street, city, state, postal code, categories (comma-separated). Its
+' lists.txt, if there, names the folder's distribution lists, one a line. Other folders are mail
+' folders.
 Imports System.Collections
 Imports System.IO
 
@@ -114,7 +115,7 @@ Public Class MAPIFolder
 
     Public ReadOnly Property Items() As Items
         Get
-            Return New Items(Path.Combine(dir, "contacts.txt"))
+            Return New Items(dir)
         End Get
     End Property
 End Class
@@ -123,10 +124,14 @@ Public Class Items
     Implements IEnumerable
     Private contacts As New ArrayList
 
-    Friend Sub New(ByVal contactsFile As String)
-        If Not File.Exists(contactsFile) Then Return
-        For Each line As String In File.ReadAllLines(contactsFile)
+    Friend Sub New(ByVal dir As String)
+        If Not File.Exists(Path.Combine(dir, "contacts.txt")) Then Return
+        For Each line As String In File.ReadAllLines(Path.Combine(dir, "contacts.txt"))
             If line.Trim() <> "" Then contacts.Add(New ContactItem(line.Split(ControlChars.Tab)))
+        Next
+        If Not File.Exists(Path.Combine(dir, "lists.txt")) Then Return
+        For Each line As String In File.ReadAllLines(Path.Combine(dir, "lists.txt"))
+            If line.Trim() <> "" Then contacts.Add(New DistListItem())
         Next
     End Sub
 
@@ -155,7 +160,7 @@ Public Class ContactItem
     Public ReadOnly Property MailingAddressState As String
     Public ReadOnly Property MailingAddressPostalCode As String
     ''' <summary>
-    ''' One category a line; Nothing when the contact has none.
+    ''' Comma-separated, as in the store; Nothing when the contact has none.
     ''' </summary>
     Public ReadOnly Property Categories As String
 
@@ -166,6 +171,12 @@ Public Class ContactItem
         MailingAddressCity = fields(2)
         MailingAddressState = fields(3)
         MailingAddressPostalCode = fields(4)
-        If Not String.IsNullOrEmpty(fields(5)) Then Categories = fields(5).Replace(",", ControlChars.Lf)
+        If Not String.IsNullOrEmpty(fields(5)) Then Categories = fields(5)
     End Sub
+End Class
+
+''' <summary>
+''' A distribution list. The program reads none of its members.
+''' </summary>
+Public Class DistListItem
 End Class
