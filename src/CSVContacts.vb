@@ -125,9 +125,10 @@ Public Class CSVContacts
             Environment.Exit(0)
         End If
 
-        ReDim contactArray(textArray.GetLength(0) - 1)
+        ' Row 0 is the header line, so the contacts come from row 1 on.
+        ReDim contactArray(textArray.GetLength(0) - 2)
         Dim index As Int32
-        For index = 0 To CType(contactArray.Length - 1, Int32)
+        For index = 1 To CType(contactArray.Length, Int32)
             ' All five members are assigned on each pass, so nothing carries over from the
             ' previous row.
             Dim contact As frmMapping.Contact
@@ -141,7 +142,7 @@ Public Class CSVContacts
             contact.city = textArray(index, city)
             contact.state = textArray(index, state)
             contact.zip = textArray(index, zip)
-            contactArray(index) = contact
+            contactArray(index - 1) = contact
         Next
         Return contactArray
     End Function

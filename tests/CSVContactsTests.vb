@@ -19,11 +19,10 @@ Public Class CSVContactsTests
 
         Assert.Equal(New String() {"First", "Last", "Street", "City", "State", "Zip"}, csv.Fields)
         Dim contacts As frmMapping.Contact() = csv.FillArray(0, 1, 2, 3, 4, 5)
-        ' Row 0, the header line, becomes a contact too.
-        Assert.Equal(New String() {"First Last", "Jane Doe", "John Smith"}, contacts.Select(Function(c) c.name).ToArray())
-        Assert.Equal("Springfield", contacts(1).city)
-        Assert.Equal("62701", contacts(1).zip)
-        Assert.Equal("97201", contacts(2).zip)
+        Assert.Equal(New String() {"Jane Doe", "John Smith"}, contacts.Select(Function(c) c.name).ToArray())
+        Assert.Equal("Springfield", contacts(0).city)
+        Assert.Equal("62701", contacts(0).zip)
+        Assert.Equal("97201", contacts(1).zip)
     End Sub
 
     <Fact>
@@ -31,10 +30,9 @@ Public Class CSVContactsTests
         Dim csv As CSVContacts = ReadCsv("Name,Zip,Street,City,State" & vbLf & "Ann Lee,45402,12 Birch Rd,Dayton,OH")
 
         Dim contacts As frmMapping.Contact() = csv.FillArray(0, -1, 2, 3, 4, 1)
-        Assert.Equal(2, contacts.Length)
-        Assert.Equal("Ann Lee", contacts(1).name)
-        Assert.Equal("12 Birch Rd", contacts(1).address)
-        Assert.Equal("45402", contacts(1).zip)
+        Assert.Equal("Ann Lee", contacts.Single().name)
+        Assert.Equal("12 Birch Rd", contacts(0).address)
+        Assert.Equal("45402", contacts(0).zip)
     End Sub
 
 End Class
