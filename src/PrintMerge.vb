@@ -123,14 +123,16 @@ Public Class PrintMerge
     ' This function gets the paper size for a given printer and kind.
     Private Function GetPaperSize(ByVal ps As PrinterSettings, ByVal Kind As PaperKind) As PaperSize
         Dim thePS As PaperSize
-        ' The first size of the requested kind wins. If the printer lists none of that kind, its
-        ' first listed size is used instead.
+        ' The first size of the requested kind wins. If the printer lists none of that kind, a new
+        ' custom size is used for Custom, which the caller resizes, and its first listed size for
+        ' any other kind.
         For Each ps1 As PaperSize In ps.PaperSizes
             If ps1.Kind = Kind Then
                 thePS = ps1
                 Exit For
             End If
         Next
+        If thePS Is Nothing AndAlso Kind = PaperKind.Custom Then Return New PaperSize("Custom", 0, 0)
         If thePS Is Nothing Then Return ps.PaperSizes(0)
         Return thePS
     End Function

@@ -20,8 +20,9 @@ Public Class PrintMergeTests
         Return result
     End Function
 
-    Private Function PrintToFile(ByVal merge As PrintMerge, ByVal printType As PrintMerge.MergeType) As Integer
+    Private Function PrintToFile(ByVal merge As PrintMerge, ByVal printType As PrintMerge.MergeType, ByVal printer As String) As Integer
         Dim settings As New PrinterSettings()
+        settings.PrinterName = printer
         settings.PrintToFile = True
         settings.PrintFileName = Path.GetTempFileName()
         merge.PrintSettings(printType) = settings
@@ -29,18 +30,26 @@ Public Class PrintMergeTests
         Return File.ReadAllLines(settings.PrintFileName).Count(Function(line) line.StartsWith("%%Page:"))
     End Function
 
+    ' .ci/run sets up both printers. Letter lists only Letter and Legal, no custom size. Under Mono,
+    ' choosing a second printer gives the default printer that printer's paper list, so the jobs
+    ' run in this order, as one case: Letter comes last.
+    Public Shared ReadOnly Jobs As Object()() = {
+        New Object() {PrintMerge.MergeType.Number10Envelope, 5, "PDF"},
+        New Object() {PrintMerge.MergeType.QuarterFoldEnvelope, 5, "PDF"},
+        New Object() {PrintMerge.MergeType.Postcard, 5, "PDF"},
+        New Object() {PrintMerge.MergeType.PostcardSheet, 2, "PDF"},
+        New Object() {PrintMerge.MergeType.QuarterFoldEnvelope, 5, "Letter"},
+        New Object() {PrintMerge.MergeType.Postcard, 5, "Letter"}}
+
     <Theory>
-    <InlineData(PrintMerge.MergeType.Number10Envelope, 5)>
-    <InlineData(PrintMerge.MergeType.QuarterFoldEnvelope, 5)>
-    <InlineData(PrintMerge.MergeType.Postcard, 5)>
-    <InlineData(PrintMerge.MergeType.PostcardSheet, 2)>
-    Public Sub EachJobPrintsAllItsPages(ByVal printType As PrintMerge.MergeType, ByVal pages As Integer)
+    <MemberData(NameOf(Jobs), DisableDiscoveryEnumeration:=True)>
+    Public Sub EachJobPrintsAllItsPages(ByVal printType As PrintMerge.MergeType, ByVal pages As Integer, ByVal printer As String)
         Dim merge As New PrintMerge()
         merge.Contacts = Contacts(5)
         merge.ReturnAddress = "Me" & vbLf & "1 Elm St"
 
-        Assert.Equal(pages, PrintToFile(merge, printType))
-        Assert.Equal(pages, PrintToFile(merge, printType))
+        Assert.Equal(pages, PrintToFile(merge, printType, printer))
+        Assert.Equal(pages, PrintToFile(merge, printType, printer))
     End Sub
 
     <Fact>
