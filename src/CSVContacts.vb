@@ -24,7 +24,7 @@ Public Class CSVContacts
         Get
             Dim result(textArray.GetLength(1) - 1) As String
             Dim index As Int32
-            For index = 0 To CType(textArray.GetLength(1) - 1, Int32)
+            For index = 0 To textArray.GetLength(1) - 1
                 result(index) = textArray(0, index)
             Next
             Return result
@@ -63,26 +63,26 @@ Public Class CSVContacts
         ' is separated by commas
 
         ' Parse the raw text into a 2D array
-        Dim firstIndex As String() = rawText.Split(vbLf.ToCharArray())
+        Dim lines As String() = rawText.Split(vbLf.ToCharArray())
         ' The column count comes from the first line. A later line with more fields throws and
         ' lands in the catch below. A shorter one leaves its extra cells as Nothing.
-        ReDim textArray(firstIndex.Length - 1, firstIndex(0).Split(",".ToCharArray()).Length - 1)
+        ReDim textArray(lines.Length - 1, lines(0).Split(",".ToCharArray()).Length - 1)
         Dim myProgress As New frmProgress
         With myProgress.ProgressBar1
             .Minimum = 0
             ' The bar advances one step per line, so Value ends exactly at Maximum.
-            .Maximum = firstIndex.Length
+            .Maximum = lines.Length
         End With
         myProgress.Show()
         Try
             Dim i As Int32
             Dim j As Int32
-            For i = 0 To CType(firstIndex.Length - 1, Int32)
-                Dim secondIndex As String() = firstIndex(i).Split(",".ToCharArray())
-                For j = 0 To CType(secondIndex.Length - 1, Int32)
+            For i = 0 To lines.Length - 1
+                Dim lineFields As String() = lines(i).Split(",".ToCharArray())
+                For j = 0 To lineFields.Length - 1
                     ' Splitting on LF alone leaves a CR on CRLF lines. CRs and quotes are
                     ' trimmed together first, so "Smith" becomes Smith at a line's end too.
-                    textArray(i, j) = secondIndex(j).Trim(("""" & vbCr).ToCharArray()).Trim()
+                    textArray(i, j) = lineFields(j).Trim(("""" & vbCr).ToCharArray()).Trim()
                 Next
                 myProgress.ProgressBar1.Value += 1
             Next
@@ -128,7 +128,7 @@ Public Class CSVContacts
         ' Row 0 is the header line, so the contacts come from row 1 on.
         ReDim contactArray(textArray.GetLength(0) - 2)
         Dim index As Int32
-        For index = 1 To CType(contactArray.Length, Int32)
+        For index = 1 To contactArray.Length
             ' All five members are assigned on each pass, so nothing carries over from the
             ' previous row.
             Dim contact As frmMapping.Contact
