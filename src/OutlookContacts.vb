@@ -40,25 +40,22 @@ Public Class OutlookContacts
     End Sub
 
     Public Function GetCategories() As String()
-        Dim aList As New ArrayList
+        Dim categoryList As New ArrayList
 
-        For Each entry As Object In contactFolders
-
-            Dim Folder As Outlook.MAPIFolder = CType(entry, Outlook.MAPIFolder)
+        For Each Folder As Outlook.MAPIFolder In contactFolders
 
             ' Distribution lists and other items that are not contacts are skipped.
             For Each folderItem As Object In Folder.Items
                 Dim Item As Outlook.ContactItem = TryCast(folderItem, Outlook.ContactItem)
 
                 If Item IsNot Nothing AndAlso Item.Categories IsNot Nothing Then
-                    Dim itemCategories As String = Item.Categories
                     ' Outlook separates the categories with commas, as in "Family, Work".
-                    For Each s As String In itemCategories.Split(","c)
+                    For Each s As String In Item.Categories.Split(","c)
                         s = s.Trim()
                         ' Duplicates are dropped, and categories keep the order in which they are
                         ' first seen.
-                        If Not aList.Contains(s) Then
-                            aList.Add(s)
+                        If Not categoryList.Contains(s) Then
+                            categoryList.Add(s)
                         End If
                     Next
                 End If
@@ -67,7 +64,7 @@ Public Class OutlookContacts
 
         Next
 
-        Return CType(aList.ToArray(GetType(String)), String())
+        Return CType(categoryList.ToArray(GetType(String)), String())
 
     End Function
 
@@ -103,9 +100,9 @@ Public Class OutlookContacts
         myProgressForm.Show()
 
         If categories IsNot Nothing Then
-            For Each s1 As String In IDs
+            For Each ID As String In IDs
                 Dim Folder As Outlook.MAPIFolder = _
-                ol.GetNamespace("MAPI").GetFolderFromID(s1, Type.Missing)
+                ol.GetNamespace("MAPI").GetFolderFromID(ID, Type.Missing)
                 Dim Items As Outlook.Items = Folder.Items
                 ' Outlook collections are 1-based, so the x = 0 lookup raises and the Catch skips
                 ' it. Items that do not cast to ContactItem are skipped the same way and do not
@@ -119,13 +116,13 @@ Public Class OutlookContacts
                             ' contact only once. A contact with no categories raises here and is
                             ' skipped.
                             If ContactItem.Categories.IndexOf(category) <> -1 Then
-                                Dim Tmp As New frmMapping.Contact
-                                Tmp.name = ContactItem.FullName
-                                Tmp.address = ContactItem.MailingAddressStreet
-                                Tmp.city = ContactItem.MailingAddressCity
-                                Tmp.state = ContactItem.MailingAddressState
-                                Tmp.zip = ContactItem.MailingAddressPostalCode
-                                contactArray(i) = Tmp
+                                Dim contact As New frmMapping.Contact
+                                contact.name = ContactItem.FullName
+                                contact.address = ContactItem.MailingAddressStreet
+                                contact.city = ContactItem.MailingAddressCity
+                                contact.state = ContactItem.MailingAddressState
+                                contact.zip = ContactItem.MailingAddressPostalCode
+                                contactArray(i) = contact
                                 i = i + 1
                                 Exit For
                             End If
@@ -141,20 +138,20 @@ Public Class OutlookContacts
             ' yields an empty array, which is handled below.
             ReDim Preserve contactArray(i - 1)
         Else
-            For Each s1 As String In IDs
+            For Each ID As String In IDs
                 Dim Folder As Outlook.MAPIFolder = _
-                ol.GetNamespace("MAPI").GetFolderFromID(s1, Type.Missing)
+                ol.GetNamespace("MAPI").GetFolderFromID(ID, Type.Missing)
                 Dim Items As Outlook.Items = Folder.Items
                 For x As Integer = 0 To Items.Count()
                     Try
                         Dim ContactItem As Outlook.ContactItem = Items.Item(x)
-                        Dim Tmp As New frmMapping.Contact
-                        Tmp.name = ContactItem.FullName
-                        Tmp.address = ContactItem.MailingAddressStreet
-                        Tmp.city = ContactItem.MailingAddressCity
-                        Tmp.state = ContactItem.MailingAddressState
-                        Tmp.zip = ContactItem.MailingAddressPostalCode
-                        contactArray(i) = Tmp
+                        Dim contact As New frmMapping.Contact
+                        contact.name = ContactItem.FullName
+                        contact.address = ContactItem.MailingAddressStreet
+                        contact.city = ContactItem.MailingAddressCity
+                        contact.state = ContactItem.MailingAddressState
+                        contact.zip = ContactItem.MailingAddressPostalCode
+                        contactArray(i) = contact
                         i = i + 1
                         With myProgressForm.ProgressBar1
                             .Value = .Value + 1
