@@ -364,14 +364,14 @@ Public Class PrintMerge
     Public Sub SaveReturnAddress()
         Try
             ' Make sure the path exists.
-            Dim m_DataPath As String = _
+            Dim dataPath As String = _
               Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & _
               "\Simple Mail Merge Utility\"
-            If Not Directory.Exists(m_DataPath) Then
-                Directory.CreateDirectory(m_DataPath)
+            If Not Directory.Exists(dataPath) Then
+                Directory.CreateDirectory(dataPath)
             End If
             ' Create the file and write to it.
-            Dim sw As StreamWriter = File.CreateText(m_DataPath & "returnaddress.txt")
+            Dim sw As StreamWriter = File.CreateText(dataPath & "returnaddress.txt")
             sw.Write(retAddr)
             sw.Close()
         Catch
@@ -382,15 +382,15 @@ Public Class PrintMerge
     Public Sub SaveReturnFont()
         Try
             ' Make sure the path exists.
-            Dim m_DataPath As String = _
+            Dim dataPath As String = _
               Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & _
               "\Simple Mail Merge Utility\"
-            If Not Directory.Exists(m_DataPath) Then
-                Directory.CreateDirectory(m_DataPath)
+            If Not Directory.Exists(dataPath) Then
+                Directory.CreateDirectory(dataPath)
             End If
             ' Create the file and write to it.
             Dim fontConv As New FontConverter
-            Dim sw As StreamWriter = File.CreateText(m_DataPath & "returnfont")
+            Dim sw As StreamWriter = File.CreateText(dataPath & "returnfont")
             ' The invariant string form lets the font be read back with ConvertFromInvariantString
             ' whatever the current culture is.
             sw.Write(fontConv.ConvertToInvariantString(ReturnFont))
@@ -403,15 +403,15 @@ Public Class PrintMerge
     Public Sub SaveAddressFont()
         Try
             ' Make sure the path exists.
-            Dim m_DataPath As String = _
+            Dim dataPath As String = _
               Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & _
               "\Simple Mail Merge Utility\"
-            If Not Directory.Exists(m_DataPath) Then
-                Directory.CreateDirectory(m_DataPath)
+            If Not Directory.Exists(dataPath) Then
+                Directory.CreateDirectory(dataPath)
             End If
             ' Create the file and write to it.
             Dim fontConv As New FontConverter
-            Dim sw As StreamWriter = File.CreateText(m_DataPath & "addressfont")
+            Dim sw As StreamWriter = File.CreateText(dataPath & "addressfont")
             sw.Write(fontConv.ConvertToInvariantString(AddressFont))
             sw.Close()
         Catch
@@ -420,13 +420,13 @@ Public Class PrintMerge
 
     ' Load a return address.
     Public Sub LoadReturnAddress()
-        Dim m_DataPath As String = _
+        Dim dataPath As String = _
           Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & _
           "\Simple Mail Merge Utility\"
         Try
-            Dim sw As StreamReader = File.OpenText(m_DataPath & "returnaddress.txt")
-            retAddr = sw.ReadToEnd()
-            sw.Close()
+            Dim sr As StreamReader = File.OpenText(dataPath & "returnaddress.txt")
+            retAddr = sr.ReadToEnd()
+            sr.Close()
         Catch
             ' A missing or unreadable file gives an empty return address, which draws as one blank
             ' line.
@@ -436,12 +436,12 @@ Public Class PrintMerge
 
     ' Load an address font.
     Public Sub LoadAddressFont()
-        Dim m_DataPath As String = _
+        Dim dataPath As String = _
           Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & _
           "\Simple Mail Merge Utility\"
         Try
             Dim fontConv As New FontConverter
-            Dim sr As StreamReader = File.OpenText(m_DataPath & "addressfont")
+            Dim sr As StreamReader = File.OpenText(dataPath & "addressfont")
             addrFont = CType(fontConv.ConvertFromInvariantString(sr.ReadToEnd()), Font)
             sr.Close()
             ' The defaults are Arial 12 for the addressee and Arial 10 for the return address.
@@ -453,12 +453,12 @@ Public Class PrintMerge
 
     ' Load a return font.
     Public Sub LoadReturnFont()
-        Dim m_DataPath As String = _
+        Dim dataPath As String = _
           Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & _
           "\Simple Mail Merge Utility\"
         Try
             Dim fontConv As New FontConverter
-            Dim sr As StreamReader = File.OpenText(m_DataPath & "returnfont")
+            Dim sr As StreamReader = File.OpenText(dataPath & "returnfont")
             retFont = CType(fontConv.ConvertFromInvariantString(sr.ReadToEnd()), Font)
             sr.Close()
             If retFont Is Nothing Then retFont = New Font("Arial", 10)
