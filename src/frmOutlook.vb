@@ -21,10 +21,6 @@ Public Class frmOutlook
         Try
             contactFolders = olContacts.GetFolders
 
-
-            Dim i As Integer
-            Dim j As Integer
-
             'Get all the categories
             Dim cat() As String = olContacts.GetCategories
 
@@ -100,15 +96,15 @@ Public Class frmOutlook
             Exit Sub
         End If
 
-        'Get all the StoreIDs
-        Dim storeIds(lstFolders.CheckedIndices.Count - 1) As String
+        'Get all the EntryIDs
+        Dim entryIds(lstFolders.CheckedIndices.Count - 1) As String
         Dim i2 As Integer
 
         For i2 = 0 To lstFolders.CheckedIndices.Count - 1
             Dim olfolder As Outlook.MAPIFolder
             olfolder = contactFolders.Item(lstFolders.CheckedIndices.Item(i2))
             ' The array holds each checked folder's EntryID, in checked order.
-            storeIds(i2) = olfolder.EntryID
+            entryIds(i2) = olfolder.EntryID
         Next
 
         ' Categories are passed only when at least one is selected, so an empty array is never
@@ -125,9 +121,9 @@ Public Class frmOutlook
             End With
 
             'Ok. Let's extract the contacts from the contact folders and store them in a contacts array.
-            contactArray = olContacts.GetContactArray(storeIds, categories)
+            contactArray = olContacts.GetContactArray(entryIds, categories)
         Else
-            contactArray = olContacts.GetContactArray(storeIds, Nothing)
+            contactArray = olContacts.GetContactArray(entryIds, Nothing)
         End If
 
         ' GetContactArray returns Nothing when no contact matched, and has told the user already.
