@@ -75,7 +75,7 @@ Public Class OutlookContacts
     ''' </summary>
     Public Function GetContactArray(ByVal IDs() As String, Optional ByVal categories() As String = Nothing)
 
-        ' With subtract one to shift to 0-based...
+        ' Size counts the items; the array's upper bound below is Size - 1.
         Dim Size As Integer = 0
         For Each ID As String In IDs
             Dim Folder As Outlook.MAPIFolder = _
